@@ -138,7 +138,7 @@ Public Class OESaleAnal
     End Sub
 
     Private Sub h_acctcdfm_Click(ByVal sender As Object, ByVal e As EventArgs) Handles h_acctcdfm.Click
-        ' Opening these lookups disables Print. Only Load sets it enabled again.
+        ' Opening these lookups disables Print. Show enables it again.
         cmdPrnt.Enabled = False
         acctcdfm.Text = HelpModule.HelpShow("acctcode", Me.Name, acctcdfm.Text, "acctcode", sBranCode, "")
         acctcdfm.Focus()
@@ -285,8 +285,8 @@ Public Class OESaleAnal
             mQuery += "group by dt.itemcode,dt.itemdesc,dt.yearmon "
         End If
         ' The pivot loop starts a new grid row whenever Code changes. All rows of one code must
-        ' therefore arrive together, ordered by description and then month.
-        mQuery += "order by 2,3 "
+        ' therefore arrive together, ordered by description, then code, then month.
+        mQuery += "order by 2,1,3 "
         dtTable = New DataTable("RptTable")
         dtTable = getdataseq(dsnCompType, dsnCompStr, mQuery)
 
@@ -419,7 +419,7 @@ nextrow:
             mQuery += "and a.spercode='" & Replace(Trim(spercode.Text), "'", "''") & "' "
         End If
         If Len(Trim(refcode.Text)) <> 0 Then
-            mQuery += "and a.reference='" & Replace(Trim(refcode.Text), "'", "''") & "' "
+            mQuery += "and a.reference like '%" & Replace(Trim(refcode.Text), "'", "''") & "%' "
         End If
         If Len(Trim(pctrcode.Text)) <> 0 Then
             mQuery += "and (isnull(b.pctrcode,0) in (" & Val(pctrcode.Text) & ")) "
@@ -491,9 +491,13 @@ nextrow:
 
         Cursor = Cursors.Default
 
+        cmdPrnt.Enabled = True
+
         On Error Resume Next
         ' Both sums are shown whatever valuefilter says. With no rows Compute returns DBNull, and
-        ' the assignment error is ignored, leaving the previous text.
+        ' the assignment error is ignored, leaving them blank.
+        tqty.Text = ""
+        tamount.Text = ""
         tqty.Text = dtTable.Compute("sum(qty)", "")
         tamount.Text = dtTable.Compute("sum(netamnt)", "")
         On Error GoTo 0
