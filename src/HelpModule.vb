@@ -9,25 +9,28 @@ Public Module HelpModule
     ''' sCurrent unchanged when nothing is picked (Esc or the window closed).
     ''' </summary>
     Public Function HelpShow(ByVal sHelpKey As String, ByVal sFormName As String, ByVal sCurrent As String, ByVal sField As String, ByVal sBranch As String, ByVal sFilter As String) As String
-        Dim dtHelp As DataTable
+        Dim sQuery As String
+        Dim values() As Object = {}
         Select Case LCase(sHelpKey)
             Case "itemcode"
-                dtHelp = getdataseq(dsnCompType, dsnCompStr, "select itemcode as code,itemdesc as descrip from icitems order by itemcode")
+                sQuery = "select itemcode as code,itemdesc as descrip from icitems order by itemcode"
             Case "itembrand"
-                dtHelp = getdataseq(dsnCompType, dsnCompStr, "select distinct brandcode as code,branddesc as descrip from icitems where brandcode is not null order by brandcode")
+                sQuery = "select distinct brandcode as code,branddesc as descrip from icitems where brandcode is not null order by brandcode"
             Case "acctcode"
-                dtHelp = getdataseq(dsnCompType, dsnCompStr, "select acctcode as code,acctdesc as descrip from glaccts" & sYearTag & " where brancode=? order by acctcode", Val(sBranch))
+                sQuery = "select acctcode as code,acctdesc as descrip from glaccts" & sYearTag & " where brancode=? order by acctcode"
+                values = {Val(sBranch)}
             Case "spercode"
-                dtHelp = getdataseq(dsnCompType, dsnCompStr, "select distinct spercode as code from glmast" & sYearTag & " where spercode is not null order by spercode")
+                sQuery = "select distinct spercode as code from glmast" & sYearTag & " where spercode is not null order by spercode"
             Case "reference"
-                dtHelp = getdataseq(dsnCompType, dsnCompStr, "select distinct reference as code from glmast" & sYearTag & " where reference is not null order by reference")
+                sQuery = "select distinct reference as code from glmast" & sYearTag & " where reference is not null order by reference"
             Case "pctrcode"
-                dtHelp = getdataseq(dsnCompType, dsnCompStr, "select distinct pctrcode as code,pctrdesc as descrip from ictran" & sYearTag & " where pctrcode is not null order by pctrcode")
+                sQuery = "select distinct pctrcode as code,pctrdesc as descrip from ictran" & sYearTag & " where pctrcode is not null order by pctrcode"
             Case "projcode"
-                dtHelp = getdataseq(dsnCompType, dsnCompStr, "select distinct projcode as code from glmast" & sYearTag & " where projcode is not null order by projcode")
+                sQuery = "select distinct projcode as code from glmast" & sYearTag & " where projcode is not null order by projcode"
             Case Else
                 Return sCurrent
         End Select
+        Dim dtHelp As DataTable = getdataseq(dsnCompType, dsnCompStr, sQuery, values)
 
         Dim mpicked As String = sCurrent
         Dim frm As New Form
