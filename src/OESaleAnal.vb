@@ -315,12 +315,12 @@ Public Class OESaleAnal
         Dim curCorrCode As String
 
         Dim mcollist As String = ""
-        ' Month columns run from datefm's month forward. The column after the loop covers the last
-        ' month. Example: 15 Jan to 10 Mar adds Jan and Feb in the loop (15 Mar is not before 10
-        ' Mar), then Mar. Every yearmon the query can return must have a column here, or the cell
-        ' assignment below throws.
+        ' Month columns run from datefm's month forward. The loop adds each month before dateto's
+        ' month, and the column after the loop is dateto's month. Example: 1 Jul to 30 Sep adds Jul
+        ' and Aug in the loop, then Sep. Every yearmon the query can return must have a column here,
+        ' or the cell assignment below throws.
         tmpdate = mdatefm
-        While tmpdate < mdateto
+        While DateDiff(DateInterval.Month, tmpdate, mdateto) > 0
             mcollist = "COL_" & Format(tmpdate, "yyyyMM")
             dtMain.Columns.Add(mcollist, GetType(Double))
             tmpdate = tmpdate.AddMonths(1)

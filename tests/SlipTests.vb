@@ -36,4 +36,13 @@ Public Class SlipTests
         Assert.Equal("", frm.tamount.Text)
         frm.Close()
     End Sub
+
+    <Fact>
+    Public Sub WholeMonthsGetNoColumnPastTheirEnd()
+        Dim frm As OESaleAnal = Open()
+        frm.datefm.Value = #1/1/2026#
+        frm.dateto.Value = #3/31/2026#
+        Assert.Equal({"Code", "Descrip", "COL_202601", "COL_202602", "COL_202603", "Total"}, Report(frm).Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
+        frm.Close()
+    End Sub
 End Class
