@@ -348,7 +348,7 @@ Public Class OESaleAnal
             ' mcode starts as "." so the first real code always opens a row.
             If mcode <> Trim(dtTable.Rows(itmp).Item("code")) Then
                 mcode = Trim(dtTable.Rows(itmp).Item("code"))
-                mdesc = Trim(dtTable.Rows(itmp).Item("Descrip"))
+                mdesc = Trim(dtTable.Rows(itmp).Item("Descrip").ToString)
                 mtotal = 0
                 dtMain.Rows.Add()
                 dtMain.Rows(dtMain.Rows.Count - 1).Item("code") = mcode
@@ -550,6 +550,7 @@ nextrow:
             With ofrm
                 .WebBrowser1.DocumentText = strContents
                 .ShowDialog()
+                .Dispose()
             End With
         End If
 

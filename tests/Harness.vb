@@ -28,7 +28,8 @@ Public Module Harness
         Rows("glmast01", {1, "SLS", 1, #1/10/2026#, "C1", "REF-A1", "S1", 7}, {1, "SLS", 2, #2/10/2026#, "C2", "REF-B2", "S2", 0},
              {1, "SRT", 3, #2/20/2026#, "C1", "RET-1", "S1", 7}, {1, "CSL", 4, #3/5/2026#, "C4", "CASH", "S2", 0},
              {1, "CSL", 5, #1/15/2026#, "C4", "CASH", "S2", 0}, {1, "CSL", 6, #2/15/2026#, "C5", "CASH", "S2", 0},
-             {2, "SLS", 1, #1/20/2026#, "C3", "REF-C1", "S3", 0}, {1, "SLS", 7, #3/20/2026#, "C2", "REF-B3", "S1", 0})
+             {2, "SLS", 1, #1/20/2026#, "C3", "REF-C1", "S3", 0}, {1, "SLS", 7, #3/20/2026#, "C2", "REF-B3", "S1", 0},
+             {1, "SLS", 8, #4/10/2026#, "C9", "REF-C9", "S1", 0})
         ' brancode, vochtype, vochno, tranno, vochdate, itemcode, qty, rate, amount, discpct,
         ' discamnt, staxpct, staxamnt, netamnt, pctrcode, pctrdesc, drcrsign, iscancel
         Rows("ictran01", {1, "SLS", 1, 1, #1/10/2026#, "I1", 10, 10, 100, 0, 0, 0, 0, 100, 1, "Retail", -1, 0},
@@ -39,7 +40,8 @@ Public Module Harness
              {1, "CSL", 5, 1, #1/15/2026#, "I3", 1, 50, 50, 0, 0, 0, 0, 50, 1, "Retail", -1, 0},
              {1, "CSL", 6, 1, #2/15/2026#, "I3", 2, 50, 100, 0, 0, 0, 0, 100, 1, "Retail", -1, 0},
              {2, "SLS", 1, 1, #1/20/2026#, "I2", 8, 5, 40, 0, 0, 0, 0, 40, 1, "Retail", -1, 0},
-             {1, "SLS", 7, 1, #3/20/2026#, "I1", 100, 10, 1000, 0, 0, 0, 0, 1000, 1, "Retail", -1, 1})
+             {1, "SLS", 7, 1, #3/20/2026#, "I1", 100, 10, 1000, 0, 0, 0, 0, 1000, 1, "Retail", -1, 1},
+             {1, "SLS", 8, 1, #4/10/2026#, "I9", 6, 1, 6, 0, 0, 0, 0, 6, 1, "Retail", -1, 0})
     End Sub
 
     ''' <summary>Sets the session of user in branch 1 of the first nbranches, then shows a new form.</summary>

@@ -24,6 +24,18 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub CodesWithNoDescriptionStillGetARow()
+        ' In April, party C9 has no account row and item I9 no item row.
+        Dim frm As OESaleAnal = Open()
+        frm.datefm.Value = #4/1/2026#
+        frm.dateto.Value = #4/30/2026#
+        Assert.Equal({"C9||6|6", "|TOTAL: |6|6"}, Lines(Report(frm)))
+        frm.showfilter.Text = "ITEM-WISE"
+        Assert.Equal({"I9||6|6", "|TOTAL: |6|6"}, Lines(Report(frm)))
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub EachFilterNarrowsTheRows()
         Dim frm As OESaleAnal = Open()
         Dim check = Sub(expected As String, box As TextBox, value As String, mode As String)
