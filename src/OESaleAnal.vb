@@ -46,7 +46,7 @@ Public Class OESaleAnal
     ''' The title's release number comes from this assembly's dll in sComponentPath. If that file is
     ''' not there, the title ends in "Rel. " with nothing after it.
     ''' </summary>
-    Private Sub GLTranlist_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub OESaleAnal_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Dim mversion As String = ""
         Dim jSon As String
         jSon = Me.GetType().Assembly.GetName().Name
@@ -556,7 +556,7 @@ nextrow:
 
     End Sub
 
-    Private Sub GLTranlist_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+    Private Sub OESaleAnal_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
         Cursor = Cursors.Default
     End Sub
 
