@@ -48,11 +48,11 @@ Public Class OESaleAnal
     ''' </summary>
     Private Sub OESaleAnal_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Dim mversion As String = ""
-        Dim jSon As String
-        jSon = Me.GetType().Assembly.GetName().Name
-        jSon = jSon + ".dll"
-        If File.Exists(sComponentPath & "\" & jSon) Then
-            Dim versionInfo As FileVersionInfo = FileVersionInfo.GetVersionInfo(sComponentPath & "\" & jSon)
+        Dim mdllname As String
+        mdllname = Me.GetType().Assembly.GetName().Name
+        mdllname = mdllname + ".dll"
+        If File.Exists(sComponentPath & "\" & mdllname) Then
+            Dim versionInfo As FileVersionInfo = FileVersionInfo.GetVersionInfo(sComponentPath & "\" & mdllname)
             mversion = versionInfo.FileVersion.ToString()
         End If
         Me.Text = sMenudesc & " @ " & sCompName + " (" & sUserId & ")" + " Rel. " & mversion
