@@ -25,7 +25,7 @@ Public Class OESaleAnal
         Dim keyCode As Keys = CType(msg.WParam.ToInt32(), Keys)
         Select Case keyCode
             Case Windows.Forms.Keys.Enter
-                Dim ctlName As String = Me.ActiveControl.GetType().Name.Trim().ToString().ToUpper()
+                Dim ctlName As String = Me.ActiveControl.GetType().Name.Trim().ToUpper()
                 If (ctlName = "TextBox".ToUpper) Then
                     SendKeys.Send("{tab}")
                     Return True
