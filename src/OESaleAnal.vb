@@ -287,7 +287,6 @@ Public Class OESaleAnal
         ' The pivot loop starts a new grid row whenever Code changes. All rows of one code must
         ' therefore arrive together, ordered by description, then code, then month.
         mQuery += "order by 2,1,3 "
-        dtTable = New DataTable("RptTable")
         dtTable = getdataseq(dsnCompType, dsnCompStr, mQuery)
 
         Cursor = Cursors.Default
