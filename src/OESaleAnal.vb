@@ -6,10 +6,8 @@ Imports System.Text
 ''' and the footer totals are built from the raw query rows, not from the grid.
 ''' </summary>
 Public Class OESaleAnal
-    Dim ActiInit As Integer = 0
     Dim misErrors As VariantType
     Dim mQuery As String
-    Dim mErrMessage As String
     Dim AlowAdd As Boolean
     Dim AlowEdt As Boolean
     Dim AlowDel As Boolean
@@ -179,32 +177,7 @@ Public Class OESaleAnal
             End If
         End If
 
-        Dim dtTranList As DataTable
-        Dim dbranch As DataTable
         Dim dtColl As DataTable
-        Dim dtRBal As DataTable
-        Dim dtPrev As DataTable
-        Dim dtRecbt As DataTable
-        Dim dtExp1 As DataTable
-        Dim dtBank As DataTable
-        Dim dtCash As DataTable
-
-        Dim curTranCode As String
-        Dim curAcctCode As String
-
-        Dim mBranNo As Integer
-        Dim tmlist As String
-        Dim drow As DataRow
-
-        Dim tmBankPrnc As Double = 0
-        Dim tmPetyPrnc As Double = 0
-        Dim tmCashChln As Double = 0
-        Dim tmCashDist As Double = 0
-        Dim tmCashPeak As Double = 0
-        Dim tmTotalColl As Double = 0
-
-        Dim nLink As Integer
-        Dim nVatBased As Integer
 
         sbranlist = ""
         ' Only the first character of each checked entry is used, and it goes into IN() without
@@ -298,20 +271,16 @@ Public Class OESaleAnal
         dtMain.Columns.Add("Descrip", GetType(String))
 
         Dim tmpdate As Date
-        Dim curdate As Date
         Dim mqty As Double
         Dim mamnt As Double
         Dim mtotal As Double = 0
 
         Dim mcode As String = "."
         Dim mdesc As String = ""
-        Dim mtotqty As Double = 0
         Dim mcolname As String = ""
 
         Dim itmp As Integer
         Dim nCtr As Integer
-
-        Dim curCorrCode As String
 
         Dim mcollist As String = ""
         ' Month columns run from datefm's month forward. The loop adds each month before dateto's
@@ -335,7 +304,6 @@ Public Class OESaleAnal
         mcolname = ""
         mqty = 0
         mamnt = 0
-        mtotqty = 0
         nCtr = 0
 
         For itmp = 0 To dtTable.Rows.Count - 1
@@ -438,7 +406,6 @@ nextrow:
         mcolname = ""
         mqty = 0
         mamnt = 0
-        mtotqty = 0
 
         ' The TOTAL row is appended last, with an empty Code, so it prints and exports after the
         ' data rows.
