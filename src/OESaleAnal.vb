@@ -534,7 +534,7 @@ nextrow:
 
     End Sub
 
-    Private Sub CompanyProfileToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CompanyProfileToolStripMenuItem.Click
+    Private Sub ExportToExcelToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExportToExcelToolStripMenuItem.Click
         If DataGridView1.Rows.Count <= 0 Then
             MsgBox("No Data Exist to Export!")
             Exit Sub

@@ -49,7 +49,7 @@ Public Class OutputTests
     <Fact>
     Public Sub ExportBeforeShowSaysNoData()
         Dim frm As OESaleAnal = Open()
-        Assert.Equal({"No Data Exist to Export!"}, Modals(Sub() frm.CompanyProfileToolStripMenuItem.PerformClick()))
+        Assert.Equal({"No Data Exist to Export!"}, Modals(Sub() frm.ExportToExcelToolStripMenuItem.PerformClick()))
         frm.Close()
     End Sub
 
