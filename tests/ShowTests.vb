@@ -1,4 +1,4 @@
-Public Class SlipTests
+Public Class ShowTests
     <Fact>
     Public Sub TotalRowTakesPartOfAReferenceLikeTheGrid()
         Dim frm As OESaleAnal = Open()
